@@ -26,6 +26,7 @@ Partial Class LZNV_DemoApp_VB_NET_ClientForm_x64
         Me.SourceFile_textBox = New System.Windows.Forms.TextBox()
         Me.TargetFile_textBox = New System.Windows.Forms.TextBox()
         Me.BrowseBtn_Source = New System.Windows.Forms.Button()
+        Me.BrowseBtn_Target = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Button_LZNVEncode = New System.Windows.Forms.Button()
@@ -73,6 +74,15 @@ Partial Class LZNV_DemoApp_VB_NET_ClientForm_x64
         Me.BrowseBtn_Source.Text = "Browse"
         Me.BrowseBtn_Source.UseVisualStyleBackColor = True
         '
+        'BrowseBtn_Target
+        '
+        Me.BrowseBtn_Target.Location = New System.Drawing.Point(459, 106)
+        Me.BrowseBtn_Target.Name = "BrowseBtn_Target"
+        Me.BrowseBtn_Target.Size = New System.Drawing.Size(75, 23)
+        Me.BrowseBtn_Target.TabIndex = 3
+        Me.BrowseBtn_Target.Text = "Browse"
+        Me.BrowseBtn_Target.UseVisualStyleBackColor = True
+        '
         'Label1
         '
         Me.Label1.AutoSize = True
@@ -106,6 +116,7 @@ Partial Class LZNV_DemoApp_VB_NET_ClientForm_x64
         Me.GroupBox1.Controls.Add(Me.Label2)
         Me.GroupBox1.Controls.Add(Me.Label1)
         Me.GroupBox1.Controls.Add(Me.BrowseBtn_Source)
+        Me.GroupBox1.Controls.Add(Me.BrowseBtn_Target)
         Me.GroupBox1.Controls.Add(Me.TargetFile_textBox)
         Me.GroupBox1.Controls.Add(Me.SourceFile_textBox)
         Me.GroupBox1.Location = New System.Drawing.Point(13, 13)
@@ -248,6 +259,7 @@ Partial Class LZNV_DemoApp_VB_NET_ClientForm_x64
     Friend WithEvents SourceFile_textBox As TextBox
     Friend WithEvents TargetFile_textBox As TextBox
     Friend WithEvents BrowseBtn_Source As Button
+    Friend WithEvents BrowseBtn_Target As Button
     Friend WithEvents Label1 As Label
     Friend WithEvents Label2 As Label
     Friend WithEvents Button_LZNVEncode As Button

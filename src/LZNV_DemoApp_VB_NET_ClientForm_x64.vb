@@ -138,7 +138,7 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
         End If
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Target.Click
 
         If (OpenFileDialog1.ShowDialog <> DialogResult.Cancel) Then
 

@@ -57,6 +57,14 @@ Public Class FormTests
         Return message
     End Function
 
+    ''' <summary>Clicks the Browse button and picks the file: its full path typed as the file name, then Enter.</summary>
+    Private Sub Browse(button As String, file As String)
+        Click(button, Sub(dialog)
+                          dialog.ActiveControl.Text = file
+                          CType(dialog.AcceptButton, Button).PerformClick()
+                      End Sub)
+    End Sub
+
     <Fact>
     Public Sub StatusSaysTheLibraryWasNotLoadedWhenItIsNotBesideTheProgram()
         Start(Folder)
@@ -117,5 +125,54 @@ Public Class FormTests
 
         Assert.StartsWith("LZNV Action result: ", message)
         Assert.NotEqual("LZNV Action result: 0", message)
+    End Sub
+
+    <Fact>
+    Public Sub BrowseForTheSourceNamesTheCompressedAndDecodedFiles()
+        Dim source As String = Path.Combine(Folder, "source.txt")
+        File.WriteAllText(source, "source")
+        Start(ProgramFolder)
+
+        Browse("BrowseBtn_Source", source)
+
+        Assert.Equal(source, Box("SourceFile_textBox").Text)
+        Assert.Equal(source & ".compressed", Box("TargetFile_textBox").Text)
+        Assert.Equal(source & ".compressed", Box("Compressed_textBox").Text)
+        Assert.Equal(source & ".compressed.original", Box("Original_textBox").Text)
+    End Sub
+
+    <Fact>
+    Public Sub BrowseForACompressedFileNamesTheOriginal()
+        Dim compressed As String = Path.Combine(Folder, "data.compressed")
+        File.WriteAllText(compressed, "compressed")
+        Start(ProgramFolder)
+
+        Browse("BrowseBtn_Compressed", compressed)
+
+        Assert.Equal(compressed, Box("Compressed_textBox").Text)
+        Assert.Equal(compressed & ".original", Box("Original_textBox").Text)
+    End Sub
+
+    <Fact>
+    Public Sub TypingTheCompressedFilenameFillsTheDecodeGroup()
+        Start(ProgramFolder)
+
+        Box("TargetFile_textBox").Text = "typed.compressed"
+
+        Assert.Equal("typed.compressed", Box("Compressed_textBox").Text)
+        Assert.Equal("typed.compressed.original", Box("Original_textBox").Text)
+    End Sub
+
+    <Fact>
+    Public Sub BrowseForTheOutputNameChangesTheCompressedFilename()
+        Dim output As String = Path.Combine(Folder, "output.bin")
+        File.WriteAllText(output, "output")
+        Start(ProgramFolder)
+        Box("SourceFile_textBox").Text = "source.txt"
+
+        Browse("BrowseBtn_Target", output)
+
+        Assert.Equal("source.txt", Box("SourceFile_textBox").Text)
+        Assert.Equal(output, Box("TargetFile_textBox").Text)
     End Sub
 End Class
