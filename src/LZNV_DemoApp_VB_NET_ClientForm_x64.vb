@@ -93,8 +93,11 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
             Return
         End If
 
-        ' If the export was not found at load, this pointer is IntPtr.Zero and
-        ' GetDelegateForFunctionPointer throws.
+        ' If the export was not found at load, this pointer is IntPtr.Zero, and no delegate can be made from it.
+        If (LZNV_DLL_Export_pfHandle = IntPtr.Zero) Then
+            Error_MSG("LZNV SDK DLL Main Proc could not be found")
+            Return
+        End If
         Dim encoder As LZNV_Encode_Decode_Main = Runtime.InteropServices.Marshal.GetDelegateForFunctionPointer(LZNV_DLL_Export_pfHandle, GetType(LZNV_Encode_Decode_Main))
         'Configure LZNV encode source and target file settings here
         Dim lznv_compress_error As Integer = 0
@@ -229,6 +232,10 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
         'Configure the LZNV decode command structure presets
         If (Compressed_textBox.TextLength = 0) Or (Original_textBox.TextLength = 0) Then
             Error_MSG("No input files were specified!")
+            Return
+        End If
+        If (LZNV_DLL_Export_pfHandle = IntPtr.Zero) Then
+            Error_MSG("LZNV SDK DLL Main Proc could not be found")
             Return
         End If
 

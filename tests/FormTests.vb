@@ -66,13 +66,18 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub StatusSaysTheLibraryWasNotLoadedWhenItIsNotBesideTheProgram()
+    Public Sub StatusEncodeAndDecodeSayTheLibraryWasNotLoadedWhenItIsNotBesideTheProgram()
         Start(Folder)
 
         Dim status As String = Box("txtBoxLZNVEncode_Status").Text
         Assert.StartsWith("LZNV SDK DLL not loaded [Current directory: " & Environment.NewLine & Folder & "]", status)
         Assert.Contains("GetLastError = 126", status)
         Assert.EndsWith(Environment.NewLine & "LZNV SDK DLL Main Proc could not be found", status)
+
+        Box("SourceFile_textBox").Text = Path.Combine(Folder, "source.txt")
+        Box("TargetFile_textBox").Text = Path.Combine(Folder, "source.compressed")
+        Assert.Equal("LZNV SDK DLL Main Proc could not be found", ClickForMessage("Button_LZNVEncode"))
+        Assert.Equal("LZNV SDK DLL Main Proc could not be found", ClickForMessage("Button_LZNVDecode"))
     End Sub
 
     <Fact>
