@@ -125,7 +125,7 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Source.Click
+    Private Sub BrowseBtn_Source_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Source.Click
 
 
         If (OpenFileDialog1.ShowDialog <> DialogResult.Cancel) Then
@@ -141,7 +141,7 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
         End If
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Target.Click
+    Private Sub BrowseBtn_Target_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Target.Click
 
         If (OpenFileDialog1.ShowDialog <> DialogResult.Cancel) Then
 
