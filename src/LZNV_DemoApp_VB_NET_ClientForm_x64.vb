@@ -194,7 +194,7 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
     ''' The handle is freed but not cleared. No delegate built from the export may be called after
     ''' this point.
     ''' </summary>
-    Private Sub OnFormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub OnFormUnload(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         'All the default Demo class (Form) unload code should be put (library unload, I/O buffer deallocation) here
         'Will be bound to the startup instance of the class
 
