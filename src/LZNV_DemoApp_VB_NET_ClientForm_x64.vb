@@ -239,7 +239,7 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
             Return
         End If
 
-        Dim encoder As LZNV_Encode_Decode_Main = Runtime.InteropServices.Marshal.GetDelegateForFunctionPointer(LZNV_DLL_Export_pfHandle, GetType(LZNV_Encode_Decode_Main))
+        Dim decoder As LZNV_Encode_Decode_Main = Runtime.InteropServices.Marshal.GetDelegateForFunctionPointer(LZNV_DLL_Export_pfHandle, GetType(LZNV_Encode_Decode_Main))
         'Configure LZNV encode source and target file settings here
 
         'Callback usage is currently disabled in this Demo App
@@ -257,7 +257,7 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
         ReDim Preserve _lznv_decode_cmd._target_file_path(_LZNV_MAXPATH_ * 2)
 
         Dim lznv_decode_error As Integer = 0
-        lznv_decode_error = encoder(_lznv_decode_cmd)
+        lznv_decode_error = decoder(_lznv_decode_cmd)
 
         MsgBox("LZNV Action result: " & lznv_decode_error, vbOKOnly, "Done!")
 
