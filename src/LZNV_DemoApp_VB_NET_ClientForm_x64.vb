@@ -256,8 +256,7 @@ Public Class LZNV_DemoApp_VB_NET_ClientForm_x64
         _lznv_decode_cmd._target_file_path = System.Text.Encoding.Unicode.GetBytes(Original_textBox.Text)
         ReDim Preserve _lznv_decode_cmd._target_file_path(_LZNV_MAXPATH_ * 2)
 
-        Dim lznv_decode_error As Integer = 0
-        lznv_decode_error = decoder(_lznv_decode_cmd)
+        Dim lznv_decode_error As Integer = decoder(_lznv_decode_cmd)
 
         MsgBox("LZNV Action result: " & lznv_decode_error, vbOKOnly, "Done!")
 
